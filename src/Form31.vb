@@ -1565,10 +1565,7 @@ Public Class Form31
                 ' g/h is the exact sum over b*e, before reduction.
                 g_ = a_ * c_ * e_ + d_ * f_ * b_
                 h_ = b_ * e_
-                k_1 = 1
-                For k_ = 1 To 100
-                    If g_ Mod k_ = 0 And h_ Mod k_ = 0 Then k_1 = k_
-                Next
+                k_1 = System.Numerics.BigInteger.GreatestCommonDivisor(g_, h_)
                 g_ = g_ / k_1
                 h_ = h_ / k_1
             Loop Until Math.Abs(g_) < 50 And Math.Abs(h_) < 50

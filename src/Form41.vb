@@ -852,10 +852,7 @@ dave1:
             ' the sum fits in Integer.
             t2 = h(1) * bunsi(1) * bunmo(2) * bunmo(3) + h(2) * bunsi(2) * bunmo(1) * bunmo(3) + h(3) * bunsi(3) * bunmo(1) * bunmo(2)
             som2 = bunmo(1) * bunmo(2) * bunmo(3)
-            t1 = 1
-            For y = 1 To 1000
-                If (t2 Mod y = 0) And (som2 Mod y = 0) Then t1 = y
-            Next y
+            t1 = System.Numerics.BigInteger.GreatestCommonDivisor(t2, som2)
             t2 = t2 / t1
             som2 = som2 / t1
 
@@ -948,10 +945,7 @@ dave1:
             Next
             t2 = h(1) * bunsi(1) * bunmo(2) * bunmo(3) + h(2) * bunsi(2) * bunmo(1) * bunmo(3) + h(3) * bunsi(3) * bunmo(1) * bunmo(2)
             som2 = bunmo(1) * bunmo(2) * bunmo(3)
-            t1 = 1
-            For y = 1 To 1000
-                If (t2 Mod y = 0) And (som2 Mod y = 0) Then t1 = y
-            Next y
+            t1 = System.Numerics.BigInteger.GreatestCommonDivisor(t2, som2)
             t2 = t2 / t1
             som2 = som2 / t1
         Loop While 50 <= Math.Abs(t2) Or 50 <= Math.Abs(som2) Or Not lba
@@ -973,6 +967,11 @@ dave1:
             ans1(3) = (ans2(3) & "#" & Math.Abs(bunsi(3)).ToString & "/" & bunmo(3).ToString & "#")
             ans1(2) = (ans2(2) & "#" & Math.Abs(bunsi(2)).ToString & "/" & bunmo(2).ToString & "#")
             ans1(1) = (ans2(1) & ((bunsi(1) / bunmo(1))).ToString)
+        End If
+        If tba(1) And Not tba(2) And tba(3) Then
+            ans1(2) = (ans2(2) & "#" & Math.Abs(bunsi(2)).ToString & "/" & bunmo(2).ToString & "#")
+            ans1(1) = (ans2(1) & ((bunsi(1) / bunmo(1))).ToString)
+            ans1(3) = (ans2(3) & ((bunsi(3) / bunmo(3))).ToString)
         End If
         If Not tba(1) And tba(2) And tba(3) Then
             ans1(1) = (ans2(1) & "#" & Math.Abs(bunsi(1)).ToString & "/" & bunmo(1).ToString & "#")
@@ -1334,12 +1333,7 @@ dave1:
                 som2 = (-1 * som2)
                 som1 = (-1 * som1)
             End If
-            t1 = 1
-            For j1 = 1 To 1000
-                If (som1 Mod j1 = 0 And som2 Mod j1 = 0) Then
-                    t1 = j1
-                End If
-            Next j1
+            t1 = System.Numerics.BigInteger.GreatestCommonDivisor(som1, som2)
             som1 = som1 / t1
             som2 = som2 / t1
             If som2 = 1 Then
@@ -1490,12 +1484,7 @@ dave1:
                 som2 = (-1 * som2)
                 som1 = (-1 * som1)
             End If
-            t1 = 1
-            For j1 = 1 To 100
-                If (som1 Mod j1 = 0 And som2 Mod j1 = 0) Then
-                    t1 = j1
-                End If
-            Next j1
+            t1 = System.Numerics.BigInteger.GreatestCommonDivisor(som1, som2)
             som1 = som1 / t1
             som2 = som2 / t1
             If som2 = 1 Then
