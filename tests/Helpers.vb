@@ -22,12 +22,13 @@ Friend Module Helpers
 
     ''' <summary>画像の長方形の中の白でない画素の数。</summary>
     Friend Function Ink(img As Image, x As Integer, y As Integer, w As Integer, h As Integer) As Integer
-        Dim b As New Bitmap(img)
+        Dim b As New Bitmap(img), n As Integer
         For i = x To x + w - 1
             For j = y To y + h - 1
-                If b.GetPixel(i, j).ToArgb() <> Color.White.ToArgb() Then Ink += 1
+                If b.GetPixel(i, j).ToArgb() <> Color.White.ToArgb() Then n += 1
             Next
         Next
+        Return n
     End Function
 
     ''' <summary>
