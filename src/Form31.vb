@@ -12,14 +12,14 @@ Public Class Form31
     ''' Problem image, drawn by gyou2 through g and shown in PictureBox1.
     ''' </summary>
     Dim img As New Bitmap(1300, 600)
-    Dim g As Graphics = Graphics.FromImage(img)
+    Public g As Graphics = Graphics.FromImage(img)
     Dim img2 As New Bitmap(600, 600)
     Dim g2 As Graphics = Graphics.FromImage(img2)
     ''' <summary>
     ''' Answer image, drawn by gyou23 through g3 and shown in PictureBox3.
     ''' </summary>
     Dim img3 As New Bitmap(300, 600)
-    Dim g3 As Graphics = Graphics.FromImage(img3)
+    Public g3 As Graphics = Graphics.FromImage(img3)
     Dim img4 As New Bitmap(600, 600)
     Dim g4 As Graphics = Graphics.FromImage(img4)
     Dim pic As New Bitmap(600, 600)
@@ -28,8 +28,8 @@ Public Class Form31
 
     Dim fntcm As New Font("Times New Roman", 23)
     Dim fnts As New Font("ＭＳ Ｐ明朝", 16)
-    Dim fnt As New Font("ＭＳ 明朝", 20)
-    Dim fntn As New Font("ＭＳ 明朝", 20, FontStyle.Bold)
+    Public fnt As New Font("ＭＳ 明朝", 20)
+    Public fntn As New Font("ＭＳ 明朝", 20, FontStyle.Bold)
     Dim fnti As New Font("ＭＳ 明朝", 20, FontStyle.Italic)
     Dim fntc As New Font("Times New Roman", 26)
     Dim fntcc As New Font("Times New Roman", 22, FontStyle.Italic)

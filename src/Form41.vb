@@ -15,14 +15,14 @@ Public Class Form41
     ''' img is the problem sheet drawn through g. mon1 to mon7 clear and show only its top-left
     ''' 600x600, which matches PictureBox1.
     ''' </summary>
-    Private g As Graphics = Graphics.FromImage(img)
+    Public g As Graphics = Graphics.FromImage(img)
     Private img2 As New Bitmap(600, 600)
     Private g2 As Graphics = Graphics.FromImage(img2)
     Private img3 As New Bitmap(300, 600)
     ''' <summary>
     ''' img3 is the answer panel, drawn through g3 and shown in PictureBox3.
     ''' </summary>
-    Private g3 As Graphics = Graphics.FromImage(img3)
+    Public g3 As Graphics = Graphics.FromImage(img3)
     Private img4 As New Bitmap(600, 600)
     Private g4 As Graphics = Graphics.FromImage(img4)
     Private pic As New Bitmap(600, 600)
@@ -30,8 +30,8 @@ Public Class Form41
 
     Private fntcm As Font = New Font("Times New Roman", 23)
     Private fnts As Font = New Font("ＭＳ Ｐ明朝", 16)
-    Private fnt As Font = New Font("ＭＳ 明朝", 20)
-    Private fntn As Font = New Font("ＭＳ 明朝", 20, FontStyle.Bold)
+    Public fnt As Font = New Font("ＭＳ 明朝", 20)
+    Public fntn As Font = New Font("ＭＳ 明朝", 20, FontStyle.Bold)
     Private fnti As Font = New Font("ＭＳ 明朝", 20, FontStyle.Italic)
     Private fntc As Font = New Font("Times New Roman", 26)
     Private fntcc As Font = New Font("Times New Roman", 22, FontStyle.Italic)

@@ -15,6 +15,17 @@ Friend Module Helpers
         End Get
     End Property
 
+    ''' <summary>メニューのボタン3または4で開いたシート。</summary>
+    Friend Function Sheet(n As Integer) As Form
+        Forms.Form1.Show()
+        CType(Forms.Form1.Controls("Button" & n), Button).PerformClick()
+        Return If(n = 3, CType(Forms.Form31, Form), Forms.Form41)
+    End Function
+
+    Friend Function Btn(f As Form, name As String) As Button
+        Return CType(f.Controls(name), Button)
+    End Function
+
     ''' <summary>PictureBox のように PerformClick のないコントロールをクリックする。</summary>
     Friend Sub Click(c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})

@@ -13,17 +13,6 @@ Public Class SheetTests
         End Function
     End Class
 
-    ''' <summary>メニューのボタン3または4で開いたシート。</summary>
-    Private Function Sheet(n As Integer) As Form
-        Forms.Form1.Show()
-        CType(Forms.Form1.Controls("Button" & n), Button).PerformClick()
-        Return If(n = 3, CType(Forms.Form31, Form), Forms.Form41)
-    End Function
-
-    Private Function Btn(f As Form, name As String) As Button
-        Return CType(f.Controls(name), Button)
-    End Function
-
     <Fact>
     Sub StartShowsForm1AtTopLeft()
         Dim f = New Start().MainFormMade()
