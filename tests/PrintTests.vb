@@ -8,8 +8,8 @@ Public Class PrintTests
 
     Private Shared ReadOnly Spool As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
 
-    ''' <summary>CUPS の待ち行列が空になるまで待ち、~/PDF にある PDF を返す。</summary>
-    Private Function Printed() As String()
+    ''' <summary>CUPS の待ち行列が空になるまで待ち、~/PDF に since から後に書かれた PDF を返す。</summary>
+    Private Function Printed(since As Date) As String()
         For i = 1 To 600
             Dim p = Process.Start(New ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim queue = p.StandardOutput.ReadToEnd()
@@ -17,7 +17,8 @@ Public Class PrintTests
             If queue.Trim() = "" Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Return If(Directory.Exists(Spool), Directory.GetFiles(Spool, "*.pdf"), New String() {})
+        If Not Directory.Exists(Spool) Then Return {}
+        Return Directory.GetFiles(Spool, "*.pdf").Where(Function(pdf) File.GetLastWriteTimeUtc(pdf) >= since).ToArray()
     End Function
 
     Private Function Page(f As Form) As Bitmap
@@ -28,7 +29,8 @@ Public Class PrintTests
     <InlineData(3)>
     <InlineData(4)>
     Sub PrintButtonPrintsAllProblemsAndAnswersBoldOrThin(n As Integer)
-        Dim before = Printed()
+        Printed(Date.UtcNow)
+        Dim start = Date.UtcNow
         Dim f = Sheet(n)
         Btn(f, "Button3").PerformClick()
         Btn(f, "Button8").PerformClick()
@@ -53,7 +55,7 @@ Public Class PrintTests
         Dim thin = Page(problems)
         Assert.True(Ink(thin, 0, 0, 1300, 1935) < Ink(bold, 0, 0, 1300, 1935), "細字のページは太字より細い")
 
-        Dim added = Printed().Except(before).ToArray()
+        Dim added = Printed(start)
         Assert.Equal(3, added.Length)
         Assert.All(added, Sub(pdf) Assert.Single(Regex.Matches(File.ReadAllText(pdf), "/Type ?/Page(?!s)")))
     End Sub
