@@ -90,6 +90,23 @@ Public Class SheetTests
         Assert.All(printForms, Sub(p) Assert.True(p.IsDisposed))
     End Sub
 
+    ''' <summary>例問表示 (Button9) の例のシートのタイルが、そのセットを描いた新しいシートを開く。</summary>
+    <Theory>
+    <InlineData(3)>
+    <InlineData(4)>
+    Sub ExampleTileOpensAFreshSheetWithThatSet(n As Integer)
+        Dim f = Sheet(n)
+        Btn(f, "Button9").PerformClick()
+        Dim example As Form = If(n = 3, CType(Forms.Form34, Form), Forms.Form44)
+        Assert.True(example.Visible)
+        Click(example.Controls("PictureBox3"))
+        Dim opened As Object = If(n = 3, CType(Forms.Form31, Form), Forms.Form41)
+        Assert.NotSame(f, opened)
+        Assert.True(opened.Visible)
+        Assert.Equal(3, CInt(opened.monnum))
+        Assert.All(CType(opened.mondai, String()).Skip(1).Take(30), Sub(dai) Assert.False(String.IsNullOrEmpty(dai)))
+    End Sub
+
     <Fact>
     Sub Form114TilesOpenForm111AndTheLastOpensForm115()
         Forms.Form114.Show()
