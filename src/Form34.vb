@@ -40,7 +40,7 @@ Public Class Form34
     End Sub
 
     Private Sub PictureBox7_Click(sender As Object, e As EventArgs) Handles PictureBox7.Click
-        ' This tile opens Form35 and selects no period.
+        ' This tile opens Form35 and selects no set.
         Form35.Close()
         Form35.Show()
 

@@ -40,7 +40,7 @@ Public Class Form44
     End Sub
 
     Private Sub PictureBox7_Click(sender As Object, e As EventArgs) Handles PictureBox7.Click
-        ' This tile opens Form45 and selects no period.
+        ' This tile opens Form45 and selects no set.
         Form45.Close()
         Form45.Show()
 
