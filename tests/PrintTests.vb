@@ -59,4 +59,23 @@ Public Class PrintTests
         Assert.Equal(3, added.Length)
         Assert.All(added, Sub(pdf) Assert.Single(Regex.Matches(File.ReadAllText(pdf), "/Type ?/Page(?!s)")))
     End Sub
+
+    ''' <summary>選択印刷: 選んだ2つのセットが1つずつ問題と答えのページになってプリンターに届き、シートは最後のセットで終わる。</summary>
+    <Theory>
+    <InlineData(3)>
+    <InlineData(4)>
+    Sub SelectivePrintPrintsEachCheckedSet(n As Integer)
+        Printed(Date.UtcNow)
+        Dim start = Date.UtcNow
+        Dim f As Object = Sheet(n)
+        Btn(f, "Button10").PerformClick()
+        Dim sel As Form = If(n = 3, CType(Forms.Form35, Form), Forms.Form45)
+        CType(sel.Controls("CheckBox2"), CheckBox).Checked = True
+        CType(sel.Controls("CheckBox5"), CheckBox).Checked = True
+        Btn(sel, "Button1").PerformClick()
+        Assert.Equal(5, CInt(f.monnum))
+        Dim added = Printed(start)
+        Assert.Equal(4, added.Length)
+        Assert.All(added, Sub(pdf) Assert.Single(Regex.Matches(File.ReadAllText(pdf), "/Type ?/Page(?!s)")))
+    End Sub
 End Class
