@@ -1982,7 +1982,7 @@ Public Class Form31
     ''' Printing needs a set to have been chosen. monnum stays 0 until one of the generator buttons
     ''' has run.
     ''' </summary>
-    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
+    Friend Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         If monnum = 0 Then
             MessageBox.Show("問題が選ばれていません。", "エラー",
                 MessageBoxButtons.OK,

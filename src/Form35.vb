@@ -1,6 +1,6 @@
 ''' <summary>
-''' シート3の選択印刷: チェックしたセットを C1 から C7 の順に Form31 の mon1 … mon7 で作り、そのたびに
-''' シートの印刷実行と同じく問題と答えの印刷フォーム (Form32, Form33) を開いて印刷する。
+''' シート3の選択印刷: チェックしたセットを C1 から C7 の順に、シートの印刷実行 (Form31.Button8_Click) で作って
+''' 問題と答えを印刷する。
 ''' </summary>
 Public Class Form35
 
@@ -12,19 +12,9 @@ Public Class Form35
         End If
         For i = 1 To 7
             If boxes(i - 1).Checked Then
-                Select Case i
-                    Case 1 : Form31.mon1()
-                    Case 2 : Form31.mon2()
-                    Case 3 : Form31.mon3()
-                    Case 4 : Form31.mon4()
-                    Case 5 : Form31.mon5()
-                    Case 6 : Form31.mon6()
-                    Case 7 : Form31.mon7()
-                End Select
-                Form32.Close()
-                Form32.Show()
-                Form33.Close()
-                Form33.Show()
+                ' 印刷実行は monnum のセットを作り直し、印刷フォームを開く。
+                Form31.monnum = i
+                Form31.Button8_Click(Button1, e)
             End If
         Next
     End Sub

@@ -1856,7 +1856,7 @@ dave:
         mon7()
     End Sub
 
-    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
+    Friend Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         If monnum = 0 Then
             MessageBox.Show("問題が選ばれていません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else

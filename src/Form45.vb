@@ -1,6 +1,6 @@
 ''' <summary>
-''' シート4の選択印刷: チェックしたセットを D1 から D7 の順に Form41 の mon1 … mon7 で作り、そのたびに
-''' シートの印刷実行と同じく問題と答えの印刷フォーム (Form42, Form43) を開いて印刷する。
+''' シート4の選択印刷: チェックしたセットを D1 から D7 の順に、シートの印刷実行 (Form41.Button8_Click) で作って
+''' 問題と答えを印刷する。
 ''' </summary>
 Public Class Form45
 
@@ -12,19 +12,9 @@ Public Class Form45
         End If
         For i = 1 To 7
             If boxes(i - 1).Checked Then
-                Select Case i
-                    Case 1 : Form41.mon1()
-                    Case 2 : Form41.mon2()
-                    Case 3 : Form41.mon3()
-                    Case 4 : Form41.mon4()
-                    Case 5 : Form41.mon5()
-                    Case 6 : Form41.mon6()
-                    Case 7 : Form41.mon7()
-                End Select
-                Form42.Close()
-                Form42.Show()
-                Form43.Close()
-                Form43.Show()
+                ' 印刷実行は monnum のセットを作り直し、印刷フォームを開く。
+                Form41.monnum = i
+                Form41.Button8_Click(Button1, e)
             End If
         Next
     End Sub
