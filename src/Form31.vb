@@ -259,7 +259,7 @@ Public Class Form31
                 g.DrawString(zs, fnt, Brushes.Black, xx + ma + 3, yy + 0)
                 ma = ma + zs.Length * 16
                 kz = kz + zs.Length
-                g.DrawArc(pen1b, ma - zs.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
+                g.DrawArc(pen1b, xx + ma - zs.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
             ElseIf Strings.Left(st, 1) = "Æ" Then
                 ' "Æ" draws ± by stacking "+" over "-" 10 px apart.
                 g.DrawString("+", fnt, Brushes.Black, xx + ma + 3, yy - 2)
@@ -500,6 +500,8 @@ Public Class Form31
             ' Consumes the character just handled.
             st = st.Remove(0, 1)
         Next
+        image.Dispose()
+        bimg.Dispose()
     End Sub
     ''' <summary>
     ''' Uses the same markup and layout rules as gyou2 but draws onto g3, the answer image shown in
@@ -598,7 +600,7 @@ Public Class Form31
                 g3.DrawString(zs, fnt, Brushes.Black, xx + ma + 3, yy + 0)
                 ma = ma + zs.Length * 16
                 kz = kz + zs.Length
-                g3.DrawArc(pen1b, ma - zs.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
+                g3.DrawArc(pen1b, xx + ma - zs.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
             ElseIf Strings.Left(st, 1) = "Æ" Then
                 g3.DrawString("+", fnt, Brushes.Black, xx + ma + 3, yy - 2)
                 g3.DrawString("-", fnt, Brushes.Black, xx + ma + 3, yy + 8)
@@ -776,6 +778,8 @@ Public Class Form31
             End If
             st = st.Remove(0, 1)
         Next
+        image.Dispose()
+        bimg.Dispose()
     End Sub
     ''' <summary>
     ''' Builds a sum or difference of two signed decimals with one decimal place. It sets dai to the
@@ -1487,7 +1491,7 @@ Public Class Form31
                 c_ = k * b_ + 100 * a_
                 d_ = b_ * 100
                 k_1 = 1
-                For k_ = 1 To 100
+                For k_ = 1 To 1000
                     If c_ Mod k_ = 0 And d_ Mod k_ = 0 Then k_1 = k_
                 Next
                 c_ = c_ / k_1

@@ -266,7 +266,7 @@ Public Class Form41
                 g.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3, yy)
                 jx1 += (gen.Length * 16)
                 jx2 += (gen.Length)
-                g.DrawArc(pen1b, jx1 - gen.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
+                g.DrawArc(pen1b, xx + jx1 - gen.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
             ElseIf Strings.Left(st, 1) = "Æ" Then
                 ' Æ draws ± by overlaying a + and a - 10 px lower.
                 g.DrawString("+", fnt, Brushes.Black, xx + jx1 + 3, yy - 2)
@@ -499,6 +499,8 @@ Public Class Form41
 
             st = st.Remove(0, 1)
         Next i
+        kag4.Dispose()
+        ka4.Dispose()
 
     End Sub
     ''' <summary>
@@ -611,7 +613,7 @@ Public Class Form41
                 g3.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3, yy)
                 jx1 += (gen.Length * 16)
                 jx2 += (gen.Length)
-                g3.DrawArc(pen1b, jx1 - gen.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
+                g3.DrawArc(pen1b, xx + jx1 - gen.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
             ElseIf Strings.Left(st, 1) = "Æ" Then
                 g3.DrawString("+", fnt, Brushes.Black, xx + jx1 + 3, yy - 2)
                 g3.DrawString("-", fnt, Brushes.Black, xx + jx1 + 3, yy + 8)
@@ -781,6 +783,8 @@ Public Class Form41
 
             st = st.Remove(0, 1)
         Next i
+        kag4.Dispose()
+        ka4.Dispose()
 
     End Sub
 
@@ -1160,7 +1164,7 @@ dave1:
             ans2 = ("Í" & kak & "#" & Math.Abs(bunsi1).ToString & "/" & som1.ToString & "#" & "Ì")
         End If
         k = (rnd.Next(0, 2))
-        If k < 2 Then
+        If k < 1 Then
             dai = (ans1 & "×" & ans2)
             ' Example (-3/4)×(+2/5): som2 = -6 and som3 = 20, reduced by 2 to -3/10, written as
             ' -#3/10#. Both factors are at most 10 over 10, so the search up to 100 finds the

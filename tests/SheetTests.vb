@@ -57,6 +57,14 @@ Public Class SheetTests
                 Next
             Next
         Next
+        ' Siki38 は今どのセットからも呼ばれないが、同じ規則で答えを作る。
+        If n = 3 Then
+            For i = 1 To 500
+                f.Siki38()
+                Assert.Equal(Value(f.dai), Value(f.kota))
+                Assert.True(Reduced(f.kota), $"Siki38: {f.dai} = {f.kota} is not in lowest terms")
+            Next
+        End If
     End Sub
 
     ''' <summary>答えの欄: 問題 i のラベルは y = 100i-80、答えは y = 100i-40。セットの前はラベルだけが答えの高さに描かれる。</summary>
