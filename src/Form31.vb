@@ -139,13 +139,13 @@ Public Class Form31
     ''' units. su sets the wrap width.
     ''' </summary>
     Public Sub gyou2(ByVal xx As Integer, ByVal yy As Integer, ByVal st As String, ByVal su As Integer)
-        Dim ma, kz, tai, z, hx As Integer
-        Dim zs, ss, zan, zans, sss As String
+        Dim ma, kz, z, hx As Integer
+        Dim zs, zan, zans, sss As String
         Dim bimg As New Bitmap(50, 100)  '新たなキャンパスに文字を描画
         Dim image As Graphics = Graphics.FromImage(bimg)
         Dim kk As Boolean = False
         Dim moz As Integer = 40
-        Dim haba, mozi, suu, sugi, lx As Integer
+        Dim haba, mozi, sugi, lx As Integer
         Dim ax, ay, bh, ah As Integer
         Dim ma1 As Integer
         ' Shifts down 12 px because numerators are drawn at yy-12; with this offset they sit at
@@ -509,13 +509,13 @@ Public Class Form31
     ''' "ß"/"á" root handling.
     ''' </summary>
     Public Sub gyou23(ByVal xx As Integer, ByVal yy As Integer, ByVal st As String, ByVal su As Integer)
-        Dim ma, kz, tai, z, hx As Integer
-        Dim zs, ss, zan, zans, sss As String
+        Dim ma, kz, z, hx As Integer
+        Dim zs, zan, zans, sss As String
         Dim bimg As New Bitmap(50, 100)  '新たなキャンパスに文字を描画
         Dim image As Graphics = Graphics.FromImage(bimg)
         Dim moz As Integer = 40
-        Dim haba, mozi, suu, sugi, lx As Integer
-        Dim ax, ay, bh, ah As Integer
+        Dim haba, mozi, sugi, lx As Integer
+        Dim bh, ah As Integer
         Dim ma1 As Integer
         yy = 12 + yy
         ma = 0
@@ -786,8 +786,8 @@ Public Class Form31
     ''' problem and kota to the answer.
     ''' </summary>
     Public Sub Siki31()
-        Dim ab1, ab2, k, z As Integer
-        Dim za1, za2, s1, s2, str, wr As String
+        Dim ab1, k, z As Integer
+        Dim za1, za2, str As String
         za1 = ""
         za2 = ""
         str = ""
@@ -859,7 +859,7 @@ Public Class Form31
     ''' kept as an exact reduced fraction in "#num/den#" markup.
     ''' </summary>
     Public Sub Siki33()
-        Dim k, z, a_, b_, k_, z_, k_1, c_, d_ As Integer
+        Dim k, z, a_, b_, k_, k_1, c_, d_ As Integer
         Dim za1, za2, s1 As String
         za1 = ""
         za2 = ""
@@ -988,7 +988,7 @@ Public Class Form31
         End If
     End Sub
     Public Sub Siki34()
-        Dim k, z, a_, b_, k_, z_, k_1, c_, d_ As Integer
+        Dim k, z, a_, b_, k_, k_1, c_, d_ As Integer
         Dim za1, za2, s1 As String
         za1 = ""
         za2 = ""
@@ -1108,7 +1108,7 @@ Public Class Form31
         End If
     End Sub
     Public Sub Siki35()
-        Dim k, z, a_, b_, k_, z_, k_1, c_, d_ As Integer
+        Dim k, z, a_, b_, k_, k_1, c_, d_ As Integer
         Dim za1, za2, s1 As String
         za1 = ""
         za2 = ""
@@ -1233,7 +1233,7 @@ Public Class Form31
     ''' sign.
     ''' </summary>
     Public Sub Siki36()
-        Dim k, z, a_, b_, k_, z_, k_1, c_, d_ As Integer
+        Dim k, z, a_, b_, k_, k_1, c_, d_ As Integer
         Dim za1, za2, s1 As String
         za1 = ""
         za2 = ""
@@ -1340,8 +1340,8 @@ Public Class Form31
     ''' In both cases the answer is an exact reduced fraction.
     ''' </summary>
     Public Sub Siki38()
-        Dim k, z, k_, z_, k_1, c_, d_, e_, f_, a_, b_ As Integer
-        Dim za1, za2, s1, s2, s3 As String
+        Dim k, z, k_, k_1, c_, d_, f_, a_, b_ As Integer
+        Dim za1, za2, s1 As String
         Dim kka As Boolean = False
         za1 = ""
         za2 = ""
@@ -1516,7 +1516,7 @@ Public Class Form31
     ''' </summary>
     Public Sub Siki37()
         Dim a_, b_, c_, d_, e_, f_, k_1, k_, g_, h_ As Integer
-        Dim za1, za2, zza1sei, zza2sei, s1 As String
+        Dim za1, za2, zza1sei, zza2sei As String
         Dim kka, kkb, kkc As Boolean
         kka = False
         kkb = False

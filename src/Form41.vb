@@ -129,25 +129,20 @@ Public Class Form41
     ''' as it is.
     ''' </summary>
     Public Sub gyou2(xx As Integer, yy As Integer, st As String, su As Integer)
-        Dim qq As String
         Dim x0 As Integer
         Dim jx As Integer
         Dim hh As Integer
-        Dim jka As Boolean
-        Dim o As Integer
         Dim ast As String
         Dim far As Integer
         Dim i, ka, j, m As Integer
         ' This local g3 is an Integer that shadows the Graphics field g3, so this routine cannot
         ' draw to img3. gyou23 names its local gg3 instead.
-        Dim ff, g0, g1, g2, g3, hk, ka3, kk As Integer
-        Dim jx1, jx2, sita2, sita3, heibun As Integer
-        Dim v1, v2, ka1, ka2, ka3j, tasu As Integer
-        Dim kaz, kaz2 As Integer
-        Dim yy2 As Integer
+        Dim ff, g0, g1, g2, g3 As Integer
+        Dim jx1, jx2, sita2 As Integer
+        Dim ka1 As Integer
+        Dim kaz As Integer
 
         Dim kak As String
-        Dim ja As String
         Dim back, gen As String
         Dim ka4 As New Bitmap(50, 100)
         Dim kag4 As Graphics = Graphics.FromImage(ka4)
@@ -508,24 +503,17 @@ Public Class Form41
     ''' handling here: Þ, Ý, ß and á fall to the plain branch and are drawn as ordinary characters.
     ''' </summary>
     Public Sub gyou23(xx As Integer, yy As Integer, st As String, su As Integer)
-        Dim qq As String
         Dim x0 As Integer
-        Dim jx As Integer
         Dim hh As Integer
-        Dim jka As Boolean
-        Dim o As Integer
         Dim ast As String
         Dim far As Integer
         Dim i, ka, j, m As Integer
         ' The local is named gg3 so that g3 here still means the answer-panel Graphics field.
-        Dim ff, g0, g1, g2, gg3, hk, ka3, kk As Integer
-        Dim jx1, jx2, sita2, sita3, heibun As Integer
-        Dim v1, v2, ka1, ka2, ka3j, tasu As Integer
-        Dim kaz, kaz2 As Integer
-        Dim yy2 As Integer
+        Dim ff, g0, g1, g2, gg3 As Integer
+        Dim jx1, jx2, sita2 As Integer
+        Dim ka1 As Integer
 
         Dim kak As String
-        Dim ja As String
         Dim back, gen As String
         Dim ka4 As New Bitmap(50, 100)
         Dim kag4 As Graphics = Graphics.FromImage(ka4)
@@ -793,16 +781,16 @@ Public Class Form41
         Dim bunsi(3) As Integer
         Dim bunmo(3) As Integer
         Dim h(3) As Integer
-        Dim som1, som2 As Integer
+        Dim som2 As Integer
         Dim ans1(3) As String
         Dim ans2(3) As String
 
 
         Dim i As Integer
         Dim y, t1 As Integer
-        Dim k, m As Integer
+        Dim k As Integer
         Dim t2 As Integer
-        Dim r, e As Integer
+        Dim r As Integer
         Dim k1 As Integer
 
         For k1 = 0 To 3
@@ -884,13 +872,13 @@ dave1:
         Dim bunsi(3) As Integer
         Dim bunmo(3) As Integer
         Dim h(3) As Integer
-        Dim som1, som2 As Integer
+        Dim som2 As Integer
         Dim ans1(3) As String
         Dim ans2(3) As String
 
         Dim tba(3) As Boolean
         Dim lba As Boolean = False
-        Dim iba, rba, ss, kaa As Integer
+        Dim iba, ss As Integer
         Dim i, y, t1, t2, r As Integer
         For ss = 0 To 3
             ans1(ss) = ""
@@ -1004,7 +992,7 @@ dave1:
 
     End Sub
     Public Sub Siki43() '加減乗除
-        Dim bunsi, bunmo, t1, k As Integer
+        Dim bunsi, bunmo, k As Integer
         Dim ans1 As String = ""
         Dim ans2 As String = ""
         ' Two signed integers from ±1 to ±15. Positives get an explicit + inside the parentheses,
@@ -1041,7 +1029,7 @@ dave1:
     Public Sub Siki44() '加減乗除
         Dim bunsi(10), som As Integer
         Dim ans1(10) As String
-        Dim i, t1, t2, k1 As Integer
+        Dim i, k1 As Integer
         Dim k2 As Integer
         kota = ""
         dai = ""
@@ -1081,7 +1069,7 @@ dave1:
         Loop While Math.Abs(som) >= 1000
     End Sub
     Public Sub Siki45() '加減乗除
-        Dim bunsi, bunsi1, bunmo, t1, t, k, j1, som1 As Integer
+        Dim bunsi, bunsi1, bunmo, t1, k, j1, som1 As Integer
         Dim ans1, ans2, kak As String
         Dim som2, som3 As Integer
         ans1 = ""
@@ -1229,10 +1217,9 @@ dave1:
     End Sub
     Public Sub Siki46() '加減乗除
         '小数×分数
-        Dim bunsi1, bunmo, bunmo1, som3, som4 As Integer
+        Dim bunsi1, bunmo, bunmo1, som3 As Integer
         Dim som1, som2 As Integer
         Dim ans1, ans2, kak As String
-        Dim a As Double
         Dim k As Integer
         Dim t1, j1, t As Integer
         ans1 = ""
@@ -1357,7 +1344,7 @@ dave1:
     End Sub
     Public Sub Siki47() '加減乗除
         '分数３こかけざん。
-        Dim bunsi1, bunmo, bunmo1, bunsi2, bunmo2, som3, som4 As Integer
+        Dim bunsi1, bunmo, bunmo1, bunsi2, bunmo2, som3 As Integer
         Dim som1, som2, j1 As Integer
         Dim ans1, ans2, ans3, kak As String
         Dim t1, t As Integer
@@ -1512,7 +1499,7 @@ dave1:
     ''' Siki47.
     ''' </summary>
     Public Sub mon1() '
-        Dim ha, i, lin, m, i1, s As Integer, dai, kot, kots As String, sa, calflg As Boolean
+        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
         ' monnum records which set is shown. Button8 regenerates the same kind from it and Button7
         ' picks the answer layout from it; it stays 0 until a set is made.
         monnum = 1
@@ -1567,7 +1554,7 @@ dave:
 
     End Sub
     Public Sub mon2() '
-        Dim ha, i, lin, m, i1, s As Integer, dai, kot, kots As String, sa, calflg As Boolean
+        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
         monnum = 2
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1611,7 +1598,7 @@ dave:
 
     End Sub
     Public Sub mon3()
-        Dim ha, i, lin, m, i1, s As Integer, dai, kot, kots As String, sa, calflg As Boolean
+        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
         monnum = 3
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1655,7 +1642,7 @@ dave:
 
     End Sub
     Public Sub mon4()
-        Dim ha, i, lin, m, i1, s As Integer, dai, kot, kots As String, sa, calflg As Boolean
+        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
         monnum = 4
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1700,7 +1687,7 @@ dave:
 
     End Sub
     Public Sub mon5() '正の数と負の数の乗法及び除法(整数×分数)
-        Dim ha, i, lin, m, i1, s As Integer, dai, kot, kots As String, sa, calflg As Boolean
+        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
         monnum = 5
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1744,7 +1731,7 @@ dave:
 
     End Sub
     Public Sub mon6() '正の数と負の数の乗法(小数×分数)
-        Dim ha, i, lin, m, i1, s As Integer, dai, kot, kots As String, sa, calflg As Boolean
+        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
         monnum = 6
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1788,7 +1775,7 @@ dave:
 
     End Sub
     Public Sub mon7() '正の数と負の数の乗法←３こかけ算
-        Dim ha, i, lin, m, i1, s As Integer, dai, kot, kots As String, sa, calflg As Boolean
+        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
         monnum = 7
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
