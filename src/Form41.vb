@@ -1499,7 +1499,7 @@ dave1:
     ''' Siki47.
     ''' </summary>
     Public Sub mon1() '
-        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
+        Dim ha, i, m, s As Integer, z, kot, kots As String, sa As Boolean
         ' monnum records which set is shown. Button8 regenerates the same kind from it and Button7
         ' picks the answer layout from it; it stays 0 until a set is made.
         monnum = 1
@@ -1520,9 +1520,7 @@ dave:
             kot = ""
             sa = False
             Siki41()
-            ' The local dai shadows the field, so Me.dai is needed to read what Siki41 wrote. The
-            ' heading assignment below changes only the local.
-            kot = Me.dai
+            kot = dai
             kots = kota
             ' Unfilled slots are still empty and cannot match, so this rejects only true repeats.
             ' The generator must be able to yield at least 30 different problems, or this retry
@@ -1548,13 +1546,13 @@ dave:
 
             End If
         Next i
-        dai = "　次の式を計算しなさい。"
-        gyou2(0, 0, "１." & dai, 20)
+        z = "　次の式を計算しなさい。"
+        gyou2(0, 0, "１." & z, 20)
         PictureBox1.Image = img
 
     End Sub
     Public Sub mon2() '
-        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
+        Dim ha, i, m, s As Integer, z, kot, kots As String, sa As Boolean
         monnum = 2
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1571,7 +1569,7 @@ dave:
             kots = ""
             sa = False
             Siki42()
-            kot = Me.dai
+            kot = dai
             kots = kota
             For s = 1 To lg - 1
                 If kot = mondai(s) Then
@@ -1592,13 +1590,13 @@ dave:
                 gyou2(50, 100 * i - 40, "(" & i.ToString & ") " & mondai(i), 20)
             End If
         Next i
-        dai = "　次の式を計算しなさい。"
-        gyou2(0, 0, "２." & dai, 25)
+        z = "　次の式を計算しなさい。"
+        gyou2(0, 0, "２." & z, 25)
         PictureBox1.Image = img
 
     End Sub
     Public Sub mon3()
-        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
+        Dim ha, i, m, s As Integer, z, kot, kots As String, sa As Boolean
         monnum = 3
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1615,7 +1613,7 @@ dave:
             kots = ""
             sa = False
             Siki43()
-            kot = Me.dai
+            kot = dai
             kots = kota
             For s = 1 To lg - 1
                 If kot = mondai(s) Then
@@ -1636,13 +1634,13 @@ dave:
                 gyou2(50, 100 * i - 40, "(" & i.ToString & ") " & mondai(i), 25)
             End If
         Next i
-        dai = "　次の式を計算しなさい。"
-        gyou2(0, 0, "３." & dai, 20)
+        z = "　次の式を計算しなさい。"
+        gyou2(0, 0, "３." & z, 20)
         PictureBox1.Image = img
 
     End Sub
     Public Sub mon4()
-        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
+        Dim ha, i, m, s As Integer, z, kot, kots As String, sa As Boolean
         monnum = 4
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1660,7 +1658,7 @@ dave:
             kots = ""
             sa = False
             Siki44()
-            kot = Me.dai
+            kot = dai
             kots = kota
             For s = 1 To lg - 1
                 If kot = mondai(s) Then
@@ -1681,13 +1679,13 @@ dave:
                 gyou2(50, 100 * i - 40, "(" & i.ToString & ") " & mondai(i), 25)
             End If
         Next i
-        dai = "　次の式を計算しなさい。"
-        gyou2(0, 0, "４." & dai, 20)
+        z = "　次の式を計算しなさい。"
+        gyou2(0, 0, "４." & z, 20)
         PictureBox1.Image = img
 
     End Sub
     Public Sub mon5() '正の数と負の数の乗法及び除法(整数×分数)
-        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
+        Dim ha, i, m, s As Integer, z, kot, kots As String, sa As Boolean
         monnum = 5
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1704,7 +1702,7 @@ dave:
             kots = ""
             sa = False
             Siki45()
-            kot = Me.dai
+            kot = dai
             kots = kota
             For s = 1 To lg - 1
                 If kot = mondai(s) Then
@@ -1725,13 +1723,13 @@ dave:
                 gyou2(50, 100 * i - 40, "(" & i.ToString & ") " & mondai(i), 25)
             End If
         Next i
-        dai = "　次の式を計算しなさい。"
-        gyou2(0, 0, "５." & dai, 20)
+        z = "　次の式を計算しなさい。"
+        gyou2(0, 0, "５." & z, 20)
         PictureBox1.Image = img
 
     End Sub
     Public Sub mon6() '正の数と負の数の乗法(小数×分数)
-        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
+        Dim ha, i, m, s As Integer, z, kot, kots As String, sa As Boolean
         monnum = 6
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1748,7 +1746,7 @@ dave:
             kots = ""
             sa = False
             Siki46()
-            kot = Me.dai
+            kot = dai
             kots = kota
             For s = 1 To lg - 1
                 If kot = mondai(s) Then
@@ -1769,13 +1767,13 @@ dave:
                 gyou2(50, 100 * i - 40, "(" & i.ToString & ") " & mondai(i), 25)
             End If
         Next i
-        dai = "　次の式を計算しなさい。"
-        gyou2(0, 0, "６." & dai, 20)
+        z = "　次の式を計算しなさい。"
+        gyou2(0, 0, "６." & z, 20)
         PictureBox1.Image = img
 
     End Sub
     Public Sub mon7() '正の数と負の数の乗法←３こかけ算
-        Dim ha, i, m, s As Integer, dai, kot, kots As String, sa As Boolean
+        Dim ha, i, m, s As Integer, z, kot, kots As String, sa As Boolean
         monnum = 7
         g.FillRectangle(Brushes.White, 0, 0, 600, 600)
         g3.FillRectangle(Brushes.White, 0, 0, 300, 600)
@@ -1792,7 +1790,7 @@ dave:
             kots = ""
             sa = False
             Siki47()
-            kot = Me.dai
+            kot = dai
             kots = kota
             For s = 1 To lg - 1
                 If kot = mondai(s) Then
@@ -1813,8 +1811,8 @@ dave:
                 gyou2(50, 100 * i - 40, "(" & i.ToString & ") " & mondai(i), 25)
             End If
         Next i
-        dai = "　次の式を計算しなさい。"
-        gyou2(0, 0, "７." & dai, 20)
+        z = "　次の式を計算しなさい。"
+        gyou2(0, 0, "７." & z, 20)
         PictureBox1.Image = img
 
     End Sub
