@@ -132,18 +132,16 @@ Public Class Form41
         Dim x0 As Integer
         Dim jx As Integer
         Dim hh As Integer
-        Dim ast As String
-        Dim far As Integer
+        Dim zan As String
+        Dim z As Integer
         Dim i, ka, j, m As Integer
-        ' This local g3 is an Integer that shadows the Graphics field g3, so this routine cannot
-        ' draw to img3. gyou23 names its local gg3 instead.
-        Dim ff, g0, g1, g2, g3 As Integer
+        Dim ff, asx1, bh, asx2, ma1 As Integer
         Dim jx1, jx2, sita2 As Integer
         Dim ka1 As Integer
         Dim kaz As Integer
 
-        Dim kak As String
-        Dim back, gen As String
+        Dim zans As String
+        Dim sss, zs As String
         Dim ka4 As New Bitmap(50, 100)
         Dim kag4 As Graphics = Graphics.FromImage(ka4)
         Dim flg As Boolean = False
@@ -219,49 +217,49 @@ Public Class Form41
                 ' Token form &text& draws a root sign, then text with a bar over it. The three
                 ' spaces keep IndexOf and Left valid when the closing & is the last character.
                 ' After the cut, st restarts at the closing &, which the removal at the bottom of
-                ' the loop eats, and gen.Length+2 spaces replace the characters taken. Example:
+                ' the loop eats, and zs.Length+2 spaces replace the characters taken. Example:
                 ' &2& draws √2 and advances 16+24 = 40 px.
                 st = (st.Remove(0, 1) & "   ")
-                far = st.IndexOf("&")
-                gen = Strings.Left(st, far)
-                back = ""
-                For j = 1 To gen.Length + 2
-                    back = (back & " ")
+                z = st.IndexOf("&")
+                zs = Strings.Left(st, z)
+                sss = ""
+                For j = 1 To zs.Length + 2
+                    sss = (sss & " ")
                 Next j
-                st = st.Remove(0, far) & back
+                st = st.Remove(0, z) & sss
                 g.DrawString("√", fnt, Brushes.Black, xx + jx1 + 3, yy)
-                g.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3 + 19, yy)
-                jx1 += (gen.Length * 16 + 24)
-                jx2 += (gen.Length + 1)
-                g.DrawLine(pen1b, xx + jx1 - gen.Length * 16, yy + 1, xx + jx1, yy + 1)
+                g.DrawString(zs, fnt, Brushes.Black, xx + jx1 + 3 + 19, yy)
+                jx1 += (zs.Length * 16 + 24)
+                jx2 += (zs.Length + 1)
+                g.DrawLine(pen1b, xx + jx1 - zs.Length * 16, yy + 1, xx + jx1, yy + 1)
             ElseIf Strings.Left(st, 1) = "@" Then
                 ' Token form @text@: the text is drawn unchanged, with no markup inside it
                 ' interpreted, at 16 px per character.
                 st = (st.Remove(0, 1) & "   ")
-                far = st.IndexOf("@")
-                gen = Strings.Left(st, far)
-                back = ""
-                For j = 1 To gen.Length + 2
-                    back = (back & " ")
+                z = st.IndexOf("@")
+                zs = Strings.Left(st, z)
+                sss = ""
+                For j = 1 To zs.Length + 2
+                    sss = (sss & " ")
                 Next j
-                st = st.Remove(0, far) & back
-                g.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3, yy)
-                jx1 += (gen.Length * 16)
-                jx2 += (gen.Length)
+                st = st.Remove(0, z) & sss
+                g.DrawString(zs, fnt, Brushes.Black, xx + jx1 + 3, yy)
+                jx1 += (zs.Length * 16)
+                jx2 += (zs.Length)
             ElseIf Strings.Left(st, 1) = "¢" Then
                 ' Token form ¢text¢ is drawn like @text@, plus a small arc over it.
                 st = (st.Remove(0, 1) & "   ")
-                far = st.IndexOf("¢")
-                gen = Strings.Left(st, far)
-                back = ""
-                For j = 1 To gen.Length + 2
-                    back = (back & " ")
+                z = st.IndexOf("¢")
+                zs = Strings.Left(st, z)
+                sss = ""
+                For j = 1 To zs.Length + 2
+                    sss = (sss & " ")
                 Next j
-                st = st.Remove(0, far) & back
-                g.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3, yy)
-                jx1 += (gen.Length * 16)
-                jx2 += (gen.Length)
-                g.DrawArc(pen1b, xx + jx1 - gen.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
+                st = st.Remove(0, z) & sss
+                g.DrawString(zs, fnt, Brushes.Black, xx + jx1 + 3, yy)
+                jx1 += (zs.Length * 16)
+                jx2 += (zs.Length)
+                g.DrawArc(pen1b, xx + jx1 - zs.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
             ElseIf Strings.Left(st, 1) = "Æ" Then
                 ' Æ draws ± by overlaying a + and a - 10 px lower.
                 g.DrawString("+", fnt, Brushes.Black, xx + jx1 + 3, yy - 2)
@@ -281,180 +279,180 @@ Public Class Form41
                 jx1 += 12
                 jx2 += 1
             ElseIf Strings.Left(st, 1) = "#" Then
-                ' Fraction token #numerator/denominator#, e.g. #3/4#. ast takes the text before /
-                ' and kak the text up to the closing #. Both / and # are required: a missing one
+                ' Fraction token #numerator/denominator#, e.g. #3/4#. zan takes the text before /
+                ' and zans the text up to the closing #. Both / and # are required: a missing one
                 ' makes IndexOf return -1 and Strings.Left throw. The appended spaces replace what
                 ' was cut, so the per-pass removal never runs out.
                 st = st.Remove(0, 1) & "  "
-                far = st.IndexOf("/")
-                ast = Strings.Left(st, far)
-                st = st.Remove(0, far + 1) & "                   　  "
-                far = st.IndexOf("#")
-                kak = Strings.Left(st, far)
-                st = st.Remove(0, far) & "                    　 "
+                z = st.IndexOf("/")
+                zan = Strings.Left(st, z)
+                st = st.Remove(0, z + 1) & "                   　  "
+                z = st.IndexOf("#")
+                zans = Strings.Left(st, z)
+                st = st.Remove(0, z) & "                    　 "
                 jx1 += 2
                 ' A zero numerator is drawn as a plain 0 with no bar, whatever the denominator.
-                If ast = "0" Then
+                If zan = "0" Then
                     g.DrawString("0", fnt, Brushes.Black, xx + jx1, yy)
                     jx1 += 15
                     jx2 += 1
                 Else
                     ' A denominator of 1 draws the numerator inline as a whole number, 15 px per
                     ' character.
-                    If kak = "1" Then
-                        g.DrawString(ast, fnt, Brushes.Black, xx + jx1, yy)
-                        jx1 += (ast.Length * 15)
-                        jx2 += ast.ToString.Length
-                    ElseIf ast.ToString.Length < kak.ToString.Length Then
+                    If zans = "1" Then
+                        g.DrawString(zan, fnt, Brushes.Black, xx + jx1, yy)
+                        jx1 += (zan.Length * 15)
+                        jx2 += zan.ToString.Length
+                    ElseIf zan.ToString.Length < zans.ToString.Length Then
                         ' The shorter part is centred over the longer by 7 px per character of
                         ' difference, half the 14 px glyph step. Here the numerator is shorter:
                         ' #1/12# shifts the 1 right by 7 px.
-                        ff = (kak.ToString.Length - ast.ToString.Length) * 7
-                        g1 = xx + jx1 + 5
+                        ff = (zans.ToString.Length - zan.ToString.Length) * 7
+                        bh = xx + jx1 + 5
                         ka = 0
-                        g2 = 0
-                        g3 = 0
+                        asx2 = 0
+                        ma1 = 0
                         sita2 = 0
-                        g0 = 0
-                        For m = 0 To ast.Length - 1
-                            If ast.Substring(m, 1) = "√" Then
+                        asx1 = 0
+                        For m = 0 To zan.Length - 1
+                            If zan.Substring(m, 1) = "√" Then
                                 ' A root in the numerator widens the bar by ka = 6 and sets sita2
                                 ' so the denominator shifts 2 px right.
-                                g.DrawString("√", fnt, Brushes.Black, g1 + ff, yy - 12)
-                                g2 = g1 + 15 + 5
-                                g1 = g1 + 15 + 2
+                                g.DrawString("√", fnt, Brushes.Black, bh + ff, yy - 12)
+                                asx2 = bh + 15 + 5
+                                bh = bh + 15 + 2
                                 ka = 6
                                 sita2 = 2
-                                jx = g1
-                                kaz = ast.Length - ast.IndexOf("√")
-                            ElseIf ast.Substring(m, 1) = "Æ" Then
-                                g.DrawString("+", fnt, Brushes.Black, g1 + ff, yy - 14)
-                                g.DrawString("-", fnt, Brushes.Black, g1 + ff, yy - 4)
-                                g1 = g1 + 14
-                            ElseIf ast.Substring(m, 1) = "^" Then
-                                g.DrawString("2", fntt, Brushes.Black, g1 + ff + 4, yy - 12)
-                                g1 = g1 + 10
-                            ElseIf ast.Substring(m, 1) >= "a" And ast.Substring(m, 1) <= "z" Then
-                                g.DrawString(ast.Substring(m, 1), fntcc, Brushes.Black, g1 + ff, yy - 12 - 5 + 2)
-                                g1 = g1 + 14
+                                jx = bh
+                                kaz = zan.Length - zan.IndexOf("√")
+                            ElseIf zan.Substring(m, 1) = "Æ" Then
+                                g.DrawString("+", fnt, Brushes.Black, bh + ff, yy - 14)
+                                g.DrawString("-", fnt, Brushes.Black, bh + ff, yy - 4)
+                                bh = bh + 14
+                            ElseIf zan.Substring(m, 1) = "^" Then
+                                g.DrawString("2", fntt, Brushes.Black, bh + ff + 4, yy - 12)
+                                bh = bh + 10
+                            ElseIf zan.Substring(m, 1) >= "a" And zan.Substring(m, 1) <= "z" Then
+                                g.DrawString(zan.Substring(m, 1), fntcc, Brushes.Black, bh + ff, yy - 12 - 5 + 2)
+                                bh = bh + 14
                             Else
-                                g.DrawString(ast.Substring(m, 1), fnt, Brushes.Black, g1 + ff, yy - 12)
-                                g1 = g1 + 14
+                                g.DrawString(zan.Substring(m, 1), fnt, Brushes.Black, bh + ff, yy - 12)
+                                bh = bh + 14
                             End If
                             If ka = 6 Then
-                                If ast.Substring(m, 1) = "+" Or ast.Substring(m, 1) = "-" Then
-                                    g0 = g1 + 5 - 14
+                                If zan.Substring(m, 1) = "+" Or zan.Substring(m, 1) = "-" Then
+                                    asx1 = bh + 5 - 14
                                 End If
                             End If
                         Next m
-                        If ast.IndexOf("√") > 0 Then
+                        If zan.IndexOf("√") > 0 Then
                             g.DrawLine(pen1b, jx + ff, yy - 11, jx + ff + 15 * kaz - 7, yy - 11)
                         End If
                         ' Denominator characters sit 23 px below the numerator, at a fixed 15 px
                         ' step.
-                        For m = 0 To kak.Length - 1
-                            If kak.Substring(m, 1) >= "a" And kak.Substring(m, 1) <= "z" Then
-                                g.DrawString(kak.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12 - 5 + 2)
-                            ElseIf kak.Substring(m, 1) = "^" Then
+                        For m = 0 To zans.Length - 1
+                            If zans.Substring(m, 1) >= "a" And zans.Substring(m, 1) <= "z" Then
+                                g.DrawString(zans.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12 - 5 + 2)
+                            ElseIf zans.Substring(m, 1) = "^" Then
                                 g.DrawString("2", fntt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12 + 2)
-                            ElseIf kak.Substring(m, 1) = "ß" Then
+                            ElseIf zans.Substring(m, 1) = "ß" Then
                                 ' ß and á draw a root in the denominator with a 10 or 25 px
                                 ' overline. They switch flg on, so the rest of the denominator is
                                 ' drawn 4 px lower, level with the root.
                                 g.DrawString("√", fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 8)
                                 flg = True
                                 g.DrawLine(pen1b, xx + jx1 + 15 + 15 * (m + 1), 25 + yy - 9, xx + jx1 + 15 + 15 * (m + 1) + 10, 25 + yy - 9)
-                            ElseIf kak.Substring(m, 1) = "á" Then
+                            ElseIf zans.Substring(m, 1) = "á" Then
                                 g.DrawString("√", fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 8)
                                 flg = True
                                 g.DrawLine(pen1b, xx + jx1 + 15 + 15 * (m + 1), 25 + yy - 9, xx + jx1 + 15 + 15 * (m + 1) + 25, 25 + yy - 9)
                             ElseIf flg = False Then
-                                g.DrawString(kak.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12)
-                                g.DrawString(kak.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12)
+                                g.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12)
+                                g.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12)
                             Else
-                                g.DrawString(kak.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 8)
+                                g.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 8)
                             End If
                         Next m
                         ' The bar length follows the denominator here: 13 px per character plus 5.
                         ' jx2 counts the fraction as one more column than its longer part.
-                        ka1 = kak.ToString.Length * 13 + 5
+                        ka1 = zans.ToString.Length * 13 + 5
                         g.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 13, 25 + yy - 12)
                         jx1 += (ka1 + 7 + 5)
-                        jx2 += (kak.ToString.Length + 1)
+                        jx2 += (zans.ToString.Length + 1)
                     Else
                         ' Numerator at least as long as the denominator: the denominator is
                         ' shifted right by ff, plus sita2 when the numerator holds a root.
-                        ff = (ast.ToString.Length - kak.ToString.Length) * 7
-                        g1 = xx + jx1 + 5
+                        ff = (zan.ToString.Length - zans.ToString.Length) * 7
+                        bh = xx + jx1 + 5
                         ka = 0
-                        g2 = 0
-                        g3 = 0
+                        asx2 = 0
+                        ma1 = 0
                         sita2 = 0
-                        g0 = 0
-                        For m = 0 To ast.Length - 1
-                            If ast.Substring(m, 1) = "√" Then
-                                g.DrawString("√", fnt, Brushes.Black, g1, yy - 12)
-                                g2 = g1 + 15 + 5
-                                g1 = g1 + 15 + 2
+                        asx1 = 0
+                        For m = 0 To zan.Length - 1
+                            If zan.Substring(m, 1) = "√" Then
+                                g.DrawString("√", fnt, Brushes.Black, bh, yy - 12)
+                                asx2 = bh + 15 + 5
+                                bh = bh + 15 + 2
                                 ka = 6
                                 sita2 = 2
-                            ElseIf ast.Substring(m, 1) = "Æ" Then
-                                g.DrawString("+", fnt, Brushes.Black, g1, yy - 14)
-                                g.DrawString("-", fnt, Brushes.Black, g1, yy - 4)
-                                g1 = g1 + 14
-                            ElseIf ast.Substring(m, 1) = "^" Then
-                                g.DrawString("2", fntt, Brushes.Black, g1 + 4, yy - 12)
-                                g1 = g1 + 10
-                            ElseIf ast.Substring(m, 1) >= "a" And ast.Substring(m, 1) <= "z" Then
-                                g.DrawString(ast.Substring(m, 1), fntcc, Brushes.Black, g1, yy - 12 - 5)
-                                g1 = g1 + 14
+                            ElseIf zan.Substring(m, 1) = "Æ" Then
+                                g.DrawString("+", fnt, Brushes.Black, bh, yy - 14)
+                                g.DrawString("-", fnt, Brushes.Black, bh, yy - 4)
+                                bh = bh + 14
+                            ElseIf zan.Substring(m, 1) = "^" Then
+                                g.DrawString("2", fntt, Brushes.Black, bh + 4, yy - 12)
+                                bh = bh + 10
+                            ElseIf zan.Substring(m, 1) >= "a" And zan.Substring(m, 1) <= "z" Then
+                                g.DrawString(zan.Substring(m, 1), fntcc, Brushes.Black, bh, yy - 12 - 5)
+                                bh = bh + 14
                             Else
-                                g.DrawString(ast.Substring(m, 1), fnt, Brushes.Black, g1, yy - 12)
-                                g1 = g1 + 14
+                                g.DrawString(zan.Substring(m, 1), fnt, Brushes.Black, bh, yy - 12)
+                                bh = bh + 14
                             End If
                             If ka = 6 Then
-                                If ast.Substring(m, 1) = "+" Or ast.Substring(m, 1) = "-" Then
-                                    g0 = g1 + 5 - 14
+                                If zan.Substring(m, 1) = "+" Or zan.Substring(m, 1) = "-" Then
+                                    asx1 = bh + 5 - 14
                                 End If
                             End If
                         Next m
                         ' The overline runs from just after the root sign to the last + or - in
                         ' the numerator. If there is none, it runs to the numerator's end.
                         If ka = 6 Then
-                            g3 = g1 + 5
-                            If g3 > g0 And g0 > 0 Then
-                                g.DrawLine(pen1b, g2, yy - 11, g0, yy - 11)
+                            ma1 = bh + 5
+                            If ma1 > asx1 And asx1 > 0 Then
+                                g.DrawLine(pen1b, asx2, yy - 11, asx1, yy - 11)
                             Else
-                                g.DrawLine(pen1b, g2, yy - 11, g3, yy - 11)
+                                g.DrawLine(pen1b, asx2, yy - 11, ma1, yy - 11)
                             End If
                         End If
 
-                        For m = 0 To kak.Length - 1
-                            If kak.Substring(m, 1) >= "a" And kak.Substring(m, 1) <= "z" Then
-                                g.DrawString(kak.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12 - 5 + 2)
-                            ElseIf kak.Substring(m, 1) = "^" Then
+                        For m = 0 To zans.Length - 1
+                            If zans.Substring(m, 1) >= "a" And zans.Substring(m, 1) <= "z" Then
+                                g.DrawString(zans.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12 - 5 + 2)
+                            ElseIf zans.Substring(m, 1) = "^" Then
                                 g.DrawString("2", fntt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12 + 2)
-                            ElseIf kak.Substring(m, 1) = "ß" Then
+                            ElseIf zans.Substring(m, 1) = "ß" Then
                                 g.DrawString("√", fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 8)
                                 flg = True
                                 g.DrawLine(pen1b, xx + jx1 + 15 + ff + sita2 + 15 * (m + 1), 25 + yy - 9, xx + jx1 + 15 + ff + sita2 + 15 * (m + 1) + 10, 25 + yy - 9)
-                            ElseIf kak.Substring(m, 1) = "á" Then
+                            ElseIf zans.Substring(m, 1) = "á" Then
                                 g.DrawString("√", fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 8)
                                 flg = True
                                 g.DrawLine(pen1b, xx + jx1 + 15 + ff + sita2 + 15 * (m + 1), 25 + yy - 9, xx + jx1 + 15 + ff + sita2 + 15 * (m + 1) + 25, 25 + yy - 9)
                             ElseIf flg = False Then
-                                g.DrawString(kak.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12)
+                                g.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12)
                             Else
-                                g.DrawString(kak.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 8)
+                                g.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 8)
                             End If
                         Next m
-                        ka1 = ast.ToString.Length * 14 + 5
+                        ka1 = zan.ToString.Length * 14 + 5
                         g.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 7 + ka, 25 + yy - 12)
                         ' Worked example #3/4#: ka1 = 1*14+5 = 19 and the bar spans 21 px (from +5
                         ' to +26). jx1 advances 19+7+5+0-5 = 26 after the 2 px lead-in, 28 px in
                         ' all, and jx2 grows by 2.
                         jx1 += (ka1 + 7 + 5 + ka - 5)
-                        jx2 += (ast.ToString.Length + 1)
+                        jx2 += (zan.ToString.Length + 1)
                     End If
                 End If
             Else
@@ -505,16 +503,15 @@ Public Class Form41
     Public Sub gyou23(xx As Integer, yy As Integer, st As String, su As Integer)
         Dim x0 As Integer
         Dim hh As Integer
-        Dim ast As String
-        Dim far As Integer
+        Dim zan As String
+        Dim z As Integer
         Dim i, ka, j, m As Integer
-        ' The local is named gg3 so that g3 here still means the answer-panel Graphics field.
-        Dim ff, g0, g1, g2, gg3 As Integer
+        Dim ff, asx1, bh, asx2, ma1 As Integer
         Dim jx1, jx2, sita2 As Integer
         Dim ka1 As Integer
 
-        Dim kak As String
-        Dim back, gen As String
+        Dim zans As String
+        Dim sss, zs As String
         Dim ka4 As New Bitmap(50, 100)
         Dim kag4 As Graphics = Graphics.FromImage(ka4)
 
@@ -565,43 +562,43 @@ Public Class Form41
                 jx2 += 1
             ElseIf Strings.Left(st, 1) = "&" Then
                 st = (st.Remove(0, 1) & "   ")
-                far = st.IndexOf("&")
-                gen = Strings.Left(st, far)
-                back = ""
-                For j = 1 To gen.Length + 2
-                    back = (back & " ")
+                z = st.IndexOf("&")
+                zs = Strings.Left(st, z)
+                sss = ""
+                For j = 1 To zs.Length + 2
+                    sss = (sss & " ")
                 Next j
-                st = st.Remove(0, far) & back
+                st = st.Remove(0, z) & sss
                 g3.DrawString("√", fnt, Brushes.Black, xx + jx1 + 3, yy)
-                g3.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3 + 19, yy)
-                jx1 += (gen.Length * 16 + 24)
-                jx2 += (gen.Length + 1)
-                g3.DrawLine(pen1b, xx + jx1 - gen.Length * 16, yy + 1, xx + jx1, yy + 1)
+                g3.DrawString(zs, fnt, Brushes.Black, xx + jx1 + 3 + 19, yy)
+                jx1 += (zs.Length * 16 + 24)
+                jx2 += (zs.Length + 1)
+                g3.DrawLine(pen1b, xx + jx1 - zs.Length * 16, yy + 1, xx + jx1, yy + 1)
             ElseIf Strings.Left(st, 1) = "@" Then
                 st = (st.Remove(0, 1) & "   ")
-                far = st.IndexOf("@")
-                gen = Strings.Left(st, far)
-                back = ""
-                For j = 1 To gen.Length + 2
-                    back = (back & " ")
+                z = st.IndexOf("@")
+                zs = Strings.Left(st, z)
+                sss = ""
+                For j = 1 To zs.Length + 2
+                    sss = (sss & " ")
                 Next j
-                st = st.Remove(0, far) & back
-                g3.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3, yy)
-                jx1 += (gen.Length * 16)
-                jx2 += (gen.Length)
+                st = st.Remove(0, z) & sss
+                g3.DrawString(zs, fnt, Brushes.Black, xx + jx1 + 3, yy)
+                jx1 += (zs.Length * 16)
+                jx2 += (zs.Length)
             ElseIf Strings.Left(st, 1) = "¢" Then
                 st = (st.Remove(0, 1) & "   ")
-                far = st.IndexOf("¢")
-                gen = Strings.Left(st, far)
-                back = ""
-                For j = 1 To gen.Length + 2
-                    back = (back & " ")
+                z = st.IndexOf("¢")
+                zs = Strings.Left(st, z)
+                sss = ""
+                For j = 1 To zs.Length + 2
+                    sss = (sss & " ")
                 Next j
-                st = st.Remove(0, far) & back
-                g3.DrawString(gen, fnt, Brushes.Black, xx + jx1 + 3, yy)
-                jx1 += (gen.Length * 16)
-                jx2 += (gen.Length)
-                g3.DrawArc(pen1b, xx + jx1 - gen.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
+                st = st.Remove(0, z) & sss
+                g3.DrawString(zs, fnt, Brushes.Black, xx + jx1 + 3, yy)
+                jx1 += (zs.Length * 16)
+                jx2 += (zs.Length)
+                g3.DrawArc(pen1b, xx + jx1 - zs.Length * 8 - 8, yy - 2, 24, 10, 185, 170)
             ElseIf Strings.Left(st, 1) = "Æ" Then
                 g3.DrawString("+", fnt, Brushes.Black, xx + jx1 + 3, yy - 2)
                 g3.DrawString("-", fnt, Brushes.Black, xx + jx1 + 3, yy + 8)
@@ -621,126 +618,126 @@ Public Class Form41
                 jx2 += 1
             ElseIf Strings.Left(st, 1) = "#" Then
                 st = st.Remove(0, 1) & "  "
-                far = st.IndexOf("/")
-                ast = Strings.Left(st, far)
-                st = st.Remove(0, far + 1) & "                                       　  "
-                far = st.IndexOf("#")
-                kak = Strings.Left(st, far)
-                st = st.Remove(0, far) & "                                    　 "
+                z = st.IndexOf("/")
+                zan = Strings.Left(st, z)
+                st = st.Remove(0, z + 1) & "                                       　  "
+                z = st.IndexOf("#")
+                zans = Strings.Left(st, z)
+                st = st.Remove(0, z) & "                                    　 "
                 jx1 += 2
-                If ast = "0" Then
+                If zan = "0" Then
                     g3.DrawString("0", fnt, Brushes.Black, xx + jx1, yy)
                     jx1 += 15
                     jx2 += 1
                 Else
-                    If kak = "1" Then
-                        g3.DrawString(ast, fnt, Brushes.Black, xx + jx1, yy)
-                        jx1 += (ast.Length * 15)
-                        jx2 += ast.ToString.Length
-                    ElseIf ast.ToString.Length < kak.ToString.Length Then
-                        ff = (kak.ToString.Length - ast.ToString.Length) * 7
-                        g1 = xx + jx1 + 5
+                    If zans = "1" Then
+                        g3.DrawString(zan, fnt, Brushes.Black, xx + jx1, yy)
+                        jx1 += (zan.Length * 15)
+                        jx2 += zan.ToString.Length
+                    ElseIf zan.ToString.Length < zans.ToString.Length Then
+                        ff = (zans.ToString.Length - zan.ToString.Length) * 7
+                        bh = xx + jx1 + 5
                         ka = 0
-                        g2 = 0
-                        gg3 = 0
+                        asx2 = 0
+                        ma1 = 0
                         sita2 = 0
-                        g0 = 0
-                        For m = 0 To ast.Length - 1
-                            If ast.Substring(m, 1) = "√" Then
-                                g3.DrawString("√", fnt, Brushes.Black, g1, yy - 12)
-                                g2 = g1 + 15 + 5
-                                g1 = g1 + 15 + 2
+                        asx1 = 0
+                        For m = 0 To zan.Length - 1
+                            If zan.Substring(m, 1) = "√" Then
+                                g3.DrawString("√", fnt, Brushes.Black, bh, yy - 12)
+                                asx2 = bh + 15 + 5
+                                bh = bh + 15 + 2
                                 ka = 6
                                 sita2 = 2
-                            ElseIf ast.Substring(m, 1) = "Æ" Then
-                                g3.DrawString("+", fnt, Brushes.Black, g1 + ff, yy - 14)
-                                g3.DrawString("-", fnt, Brushes.Black, g1 + ff, yy - 4)
-                                g1 = g1 + 14
-                            ElseIf ast.Substring(m, 1) = "^" Then
-                                g3.DrawString("2", fntt, Brushes.Black, g1 + ff + 4, yy - 12 + 2)
-                                g1 = g1 + 10
-                            ElseIf ast.Substring(m, 1) >= "a" And ast.Substring(m, 1) <= "z" Then
-                                g3.DrawString(ast.Substring(m, 1), fntcc, Brushes.Black, g1 + ff, yy - 12 - 5 + 2)
-                                g1 = g1 + 14
+                            ElseIf zan.Substring(m, 1) = "Æ" Then
+                                g3.DrawString("+", fnt, Brushes.Black, bh + ff, yy - 14)
+                                g3.DrawString("-", fnt, Brushes.Black, bh + ff, yy - 4)
+                                bh = bh + 14
+                            ElseIf zan.Substring(m, 1) = "^" Then
+                                g3.DrawString("2", fntt, Brushes.Black, bh + ff + 4, yy - 12 + 2)
+                                bh = bh + 10
+                            ElseIf zan.Substring(m, 1) >= "a" And zan.Substring(m, 1) <= "z" Then
+                                g3.DrawString(zan.Substring(m, 1), fntcc, Brushes.Black, bh + ff, yy - 12 - 5 + 2)
+                                bh = bh + 14
                             Else
-                                g3.DrawString(ast.Substring(m, 1), fnt, Brushes.Black, g1 + ff, yy - 12)
-                                g1 = g1 + 14
+                                g3.DrawString(zan.Substring(m, 1), fnt, Brushes.Black, bh + ff, yy - 12)
+                                bh = bh + 14
                             End If
                             If ka = 6 Then
-                                If ast.Substring(m, 1) = "+" Or ast.Substring(m, 1) = "-" Then
-                                    g0 = g1 + 5 - 14
+                                If zan.Substring(m, 1) = "+" Or zan.Substring(m, 1) = "-" Then
+                                    asx1 = bh + 5 - 14
                                 End If
                             End If
                         Next m
-                        For m = 0 To kak.Length - 1
-                            If kak.Substring(m, 1) >= "a" And kak.Substring(m, 1) <= "z" Then
-                                g3.DrawString(kak.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12 - 5 + 2)
-                            ElseIf kak.Substring(m, 1) = "^" Then
+                        For m = 0 To zans.Length - 1
+                            If zans.Substring(m, 1) >= "a" And zans.Substring(m, 1) <= "z" Then
+                                g3.DrawString(zans.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12 - 5 + 2)
+                            ElseIf zans.Substring(m, 1) = "^" Then
                                 g3.DrawString("2", fntt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12 + 2)
                             Else
-                                g3.DrawString(kak.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12)
+                                g3.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12)
                             End If
                         Next m
-                        ka1 = kak.ToString.Length * 13 + 5
+                        ka1 = zans.ToString.Length * 13 + 5
                         g3.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 13, 25 + yy - 12)
                         jx1 += (ka1 + 7 + 5)
-                        jx2 += (kak.ToString.Length + 1)
+                        jx2 += (zans.ToString.Length + 1)
                     Else
-                        ff = (ast.ToString.Length - kak.ToString.Length) * 7
-                        g1 = xx + jx1 + 5
+                        ff = (zan.ToString.Length - zans.ToString.Length) * 7
+                        bh = xx + jx1 + 5
                         ka = 0
-                        g2 = 0
-                        gg3 = 0
+                        asx2 = 0
+                        ma1 = 0
                         sita2 = 0
-                        g0 = 0
-                        For m = 0 To ast.Length - 1
-                            If ast.Substring(m, 1) = "√" Then
-                                g3.DrawString("√", fnt, Brushes.Black, g1, yy - 12)
-                                g2 = g1 + 15 + 5
-                                g1 = g1 + 15 + 2
+                        asx1 = 0
+                        For m = 0 To zan.Length - 1
+                            If zan.Substring(m, 1) = "√" Then
+                                g3.DrawString("√", fnt, Brushes.Black, bh, yy - 12)
+                                asx2 = bh + 15 + 5
+                                bh = bh + 15 + 2
                                 ka = 6
                                 sita2 = 2
-                            ElseIf ast.Substring(m, 1) = "Æ" Then
-                                g3.DrawString("+", fnt, Brushes.Black, g1, yy - 14)
-                                g3.DrawString("-", fnt, Brushes.Black, g1, yy - 4)
-                                g1 = g1 + 14
-                            ElseIf ast.Substring(m, 1) = "^" Then
-                                g3.DrawString("2", fntt, Brushes.Black, g1 + 4, yy - 12)
-                                g1 = g1 + 10
-                            ElseIf ast.Substring(m, 1) >= "a" And ast.Substring(m, 1) <= "z" Then
-                                g3.DrawString(ast.Substring(m, 1), fntcc, Brushes.Black, g1, yy - 12 - 5 + 2)
-                                g1 = g1 + 14
+                            ElseIf zan.Substring(m, 1) = "Æ" Then
+                                g3.DrawString("+", fnt, Brushes.Black, bh, yy - 14)
+                                g3.DrawString("-", fnt, Brushes.Black, bh, yy - 4)
+                                bh = bh + 14
+                            ElseIf zan.Substring(m, 1) = "^" Then
+                                g3.DrawString("2", fntt, Brushes.Black, bh + 4, yy - 12)
+                                bh = bh + 10
+                            ElseIf zan.Substring(m, 1) >= "a" And zan.Substring(m, 1) <= "z" Then
+                                g3.DrawString(zan.Substring(m, 1), fntcc, Brushes.Black, bh, yy - 12 - 5 + 2)
+                                bh = bh + 14
                             Else
-                                g3.DrawString(ast.Substring(m, 1), fnt, Brushes.Black, g1, yy - 12)
-                                g1 = g1 + 14
+                                g3.DrawString(zan.Substring(m, 1), fnt, Brushes.Black, bh, yy - 12)
+                                bh = bh + 14
                             End If
                             If ka = 6 Then
-                                If ast.Substring(m, 1) = "+" Or ast.Substring(m, 1) = "-" Then
-                                    g0 = g1 + 5 - 14
+                                If zan.Substring(m, 1) = "+" Or zan.Substring(m, 1) = "-" Then
+                                    asx1 = bh + 5 - 14
                                 End If
                             End If
                         Next m
                         If ka = 6 Then
-                            gg3 = g1 + 5
-                            If gg3 > g0 And g0 > 0 Then
-                                g3.DrawLine(pen1b, g2, yy - 11, g0, yy - 11)
+                            ma1 = bh + 5
+                            If ma1 > asx1 And asx1 > 0 Then
+                                g3.DrawLine(pen1b, asx2, yy - 11, asx1, yy - 11)
                             Else
-                                g3.DrawLine(pen1b, g2, yy - 11, gg3, yy - 11)
+                                g3.DrawLine(pen1b, asx2, yy - 11, ma1, yy - 11)
                             End If
                         End If
-                        For m = 0 To kak.Length - 1
-                            If kak.Substring(m, 1) >= "a" And kak.Substring(m, 1) <= "z" Then
-                                g3.DrawString(kak.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12 - 5 + 2)
-                            ElseIf kak.Substring(m, 1) = "^" Then
+                        For m = 0 To zans.Length - 1
+                            If zans.Substring(m, 1) >= "a" And zans.Substring(m, 1) <= "z" Then
+                                g3.DrawString(zans.Substring(m, 1), fntcc, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12 - 5 + 2)
+                            ElseIf zans.Substring(m, 1) = "^" Then
                                 g3.DrawString("2", fntt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12 + 2)
                             Else
-                                g3.DrawString(kak.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12)
+                                g3.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12)
                             End If
                         Next m
-                        ka1 = ast.ToString.Length * 14 + 5
+                        ka1 = zan.ToString.Length * 14 + 5
                         g3.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 7 + ka, 25 + yy - 12)
                         jx1 += (ka1 + 7 + 5 + ka - 5)
-                        jx2 += (ast.ToString.Length + 1)
+                        jx2 += (zan.ToString.Length + 1)
                     End If
                 End If
             Else
