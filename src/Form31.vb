@@ -304,9 +304,9 @@ Public Class Form31
                 ElseIf zans = "1" Then
                     g.DrawString(zan, fnt, Brushes.Black, xx + ma, yy + 0)
                     ma = ma + zan.Length * 15
-                    kz = kz + zan.ToString.Length
-                ElseIf zan.ToString.Length < zans.ToString.Length Then
-                    haba = zans.ToString.Length - zan.ToString.Length
+                    kz = kz + zan.Length
+                ElseIf zan.Length < zans.Length Then
+                    haba = zans.Length - zan.Length
                     mozi = haba * 7
                     bh = xx + ma + 5
                     ah = 0
@@ -372,17 +372,17 @@ Public Class Form31
                     ' The bar is sized from the denominator. For a 2-character denominator lx =
                     ' 31, the bar runs from xx+ma+5 to xx+ma+44, and the pen then advances lx + 12
                     ' = 43 px.
-                    lx = zans.ToString.Length * 13 + 5
+                    lx = zans.Length * 13 + 5
                     g.DrawLine(pen1b, xx + ma + 5, 25 + yy - 12, xx + ma + lx + 13, 25 + yy - 12)
                     ma = ma + lx + 7 + 5
-                    kz = kz + zans.ToString.Length + 1
+                    kz = kz + zans.Length + 1
 
                 Else
                     ' When the numerator is at least as long, the denominator is the part shifted
                     ' by mozi instead. ah becomes 6 when the numerator holds a √, which widens
                     ' both the bar and the advance by 6 px. hx moves the denominator 2 px to the
                     ' right.
-                    haba = zan.ToString.Length - zans.ToString.Length
+                    haba = zan.Length - zans.Length
                     mozi = haba * 7
                     bh = xx + ma + 5
                     ah = 0
@@ -455,12 +455,12 @@ Public Class Form31
                     Next
                     ' Worked example: for "#15/4#", lx = 33, the bar runs from xx+ma+5 to
                     ' xx+ma+40, and the pen advances 40 px.
-                    lx = zan.ToString.Length * 14 + 5
+                    lx = zan.Length * 14 + 5
                     g.DrawLine(pen1b, xx + ma + 5, 25 + yy - 12, xx + ma + lx + 7 + ah, 25 + yy - 12)
                     ma = ma + lx + 7 + 5 + ah - 5
                     ' A stacked fraction counts as its longer part plus one unit toward the wrap
                     ' limit.
-                    kz = kz + zan.ToString.Length + 1
+                    kz = kz + zan.Length + 1
                 End If
 
             Else
@@ -639,9 +639,9 @@ Public Class Form31
                 ElseIf zans = "1" Then
                     g3.DrawString(zan, fnt, Brushes.Black, xx + ma, yy + 0)
                     ma = ma + zan.Length * 15
-                    kz = kz + zan.ToString.Length
-                ElseIf zan.ToString.Length < zans.ToString.Length Then
-                    haba = zans.ToString.Length - zan.ToString.Length
+                    kz = kz + zan.Length
+                ElseIf zan.Length < zans.Length Then
+                    haba = zans.Length - zan.Length
                     mozi = haba * 7
                     bh = xx + ma + 5
                     ah = 0
@@ -685,13 +685,13 @@ Public Class Form31
                             g3.DrawString(zans.Substring(zz, 1), fnt, Brushes.Black, xx + ma + 5 + 15 * zz, 23 + yy - 12)
                         End If
                     Next
-                    lx = zans.ToString.Length * 13 + 5
+                    lx = zans.Length * 13 + 5
                     g3.DrawLine(pen1b, xx + ma + 5, 25 + yy - 12, xx + ma + lx + 13, 25 + yy - 12)
                     ma = ma + lx + 7 + 5
-                    kz = kz + zans.ToString.Length + 1
+                    kz = kz + zans.Length + 1
 
                 Else
-                    haba = zan.ToString.Length - zans.ToString.Length
+                    haba = zan.Length - zans.Length
                     mozi = haba * 7
                     bh = xx + ma + 5
                     ah = 0
@@ -744,10 +744,10 @@ Public Class Form31
                             g3.DrawString(zans.Substring(zz, 1), fnt, Brushes.Black, xx + ma + 5 + hx + mozi + 15 * zz, 23 + yy - 12)
                         End If
                     Next
-                    lx = zan.ToString.Length * 14 + 5
+                    lx = zan.Length * 14 + 5
                     g3.DrawLine(pen1b, xx + ma + 5, 25 + yy - 12, xx + ma + lx + 7 + ah, 25 + yy - 12)
                     ma = ma + lx + 7 + 5 + ah - 5
-                    kz = kz + zan.ToString.Length + 1
+                    kz = kz + zan.Length + 1
 
                 End If
 

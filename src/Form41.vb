@@ -302,12 +302,12 @@ Public Class Form41
                     If zans = "1" Then
                         g.DrawString(zan, fnt, Brushes.Black, xx + jx1, yy)
                         jx1 += (zan.Length * 15)
-                        jx2 += zan.ToString.Length
-                    ElseIf zan.ToString.Length < zans.ToString.Length Then
+                        jx2 += zan.Length
+                    ElseIf zan.Length < zans.Length Then
                         ' The shorter part is centred over the longer by 7 px per character of
                         ' difference, half the 14 px glyph step. Here the numerator is shorter:
                         ' #1/12# shifts the 1 right by 7 px.
-                        ff = (zans.ToString.Length - zan.ToString.Length) * 7
+                        ff = (zans.Length - zan.Length) * 7
                         bh = xx + jx1 + 5
                         ka = 0
                         asx2 = 0
@@ -375,14 +375,14 @@ Public Class Form41
                         Next m
                         ' The bar length follows the denominator here: 13 px per character plus 5.
                         ' jx2 counts the fraction as one more column than its longer part.
-                        ka1 = zans.ToString.Length * 13 + 5
+                        ka1 = zans.Length * 13 + 5
                         g.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 13, 25 + yy - 12)
                         jx1 += (ka1 + 7 + 5)
-                        jx2 += (zans.ToString.Length + 1)
+                        jx2 += (zans.Length + 1)
                     Else
                         ' Numerator at least as long as the denominator: the denominator is
                         ' shifted right by ff, plus sita2 when the numerator holds a root.
-                        ff = (zan.ToString.Length - zans.ToString.Length) * 7
+                        ff = (zan.Length - zans.Length) * 7
                         bh = xx + jx1 + 5
                         ka = 0
                         asx2 = 0
@@ -446,13 +446,13 @@ Public Class Form41
                                 g.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 8)
                             End If
                         Next m
-                        ka1 = zan.ToString.Length * 14 + 5
+                        ka1 = zan.Length * 14 + 5
                         g.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 7 + ka, 25 + yy - 12)
                         ' Worked example #3/4#: ka1 = 1*14+5 = 19 and the bar spans 21 px (from +5
                         ' to +26). jx1 advances 19+7+5+0-5 = 26 after the 2 px lead-in, 28 px in
                         ' all, and jx2 grows by 2.
                         jx1 += (ka1 + 7 + 5 + ka - 5)
-                        jx2 += (zan.ToString.Length + 1)
+                        jx2 += (zan.Length + 1)
                     End If
                 End If
             Else
@@ -633,9 +633,9 @@ Public Class Form41
                     If zans = "1" Then
                         g3.DrawString(zan, fnt, Brushes.Black, xx + jx1, yy)
                         jx1 += (zan.Length * 15)
-                        jx2 += zan.ToString.Length
-                    ElseIf zan.ToString.Length < zans.ToString.Length Then
-                        ff = (zans.ToString.Length - zan.ToString.Length) * 7
+                        jx2 += zan.Length
+                    ElseIf zan.Length < zans.Length Then
+                        ff = (zans.Length - zan.Length) * 7
                         bh = xx + jx1 + 5
                         ka = 0
                         asx2 = 0
@@ -678,12 +678,12 @@ Public Class Form41
                                 g3.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + 15 * m, 23 + yy - 12)
                             End If
                         Next m
-                        ka1 = zans.ToString.Length * 13 + 5
+                        ka1 = zans.Length * 13 + 5
                         g3.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 13, 25 + yy - 12)
                         jx1 += (ka1 + 7 + 5)
-                        jx2 += (zans.ToString.Length + 1)
+                        jx2 += (zans.Length + 1)
                     Else
-                        ff = (zan.ToString.Length - zans.ToString.Length) * 7
+                        ff = (zan.Length - zans.Length) * 7
                         bh = xx + jx1 + 5
                         ka = 0
                         asx2 = 0
@@ -734,10 +734,10 @@ Public Class Form41
                                 g3.DrawString(zans.Substring(m, 1), fnt, Brushes.Black, xx + jx1 + 5 + ff + sita2 + 15 * m, 23 + yy - 12)
                             End If
                         Next m
-                        ka1 = zan.ToString.Length * 14 + 5
+                        ka1 = zan.Length * 14 + 5
                         g3.DrawLine(pen1b, xx + jx1 + 5, 25 + yy - 12, xx + jx1 + ka1 + 7 + ka, 25 + yy - 12)
                         jx1 += (ka1 + 7 + 5 + ka - 5)
-                        jx2 += (zan.ToString.Length + 1)
+                        jx2 += (zan.Length + 1)
                     End If
                 End If
             Else
