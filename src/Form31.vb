@@ -145,7 +145,7 @@ Public Class Form31
         Dim image As Graphics = Graphics.FromImage(bimg)
         Dim kk As Boolean = False
         Dim moz As Integer = 40
-        Dim haba, mozi, sugi, lx As Integer
+        Dim haba, mozi, lx As Integer
         Dim ax, ay, bh, ah As Integer
         Dim ma1 As Integer
         ' Shifts down 12 px because numerators are drawn at yy-12; with this offset they sit at
@@ -492,7 +492,6 @@ Public Class Form31
                     st = st + " "
                     st = st.Remove(0, 1)
                 End If
-                sugi = ma
                 kz = 0
                 yy = yy + moz
                 ma = 0
@@ -514,7 +513,7 @@ Public Class Form31
         Dim bimg As New Bitmap(50, 100)  '新たなキャンパスに文字を描画
         Dim image As Graphics = Graphics.FromImage(bimg)
         Dim moz As Integer = 40
-        Dim haba, mozi, sugi, lx As Integer
+        Dim haba, mozi, lx As Integer
         Dim bh, ah As Integer
         Dim ma1 As Integer
         yy = 12 + yy
@@ -771,7 +770,6 @@ Public Class Form31
                     st = st + " "
                     st = st.Remove(0, 1)
                 End If
-                sugi = ma
                 kz = 0
                 yy = yy + moz
                 ma = 0
@@ -787,10 +785,9 @@ Public Class Form31
     ''' </summary>
     Public Sub Siki31()
         Dim ab1, k, z As Integer
-        Dim za1, za2, str As String
+        Dim za1, za2 As String
         za1 = ""
         za2 = ""
-        str = ""
         dai = ""
         kota = ""
         ' rnd.Next(0, 198) gives 0 to 197, so k runs from -99 to 98 tenths, that is -9.9 to 9.8.
@@ -1517,9 +1514,8 @@ Public Class Form31
     Public Sub Siki37()
         Dim a_, b_, c_, d_, e_, f_, k_1, k_, g_, h_ As Integer
         Dim za1, za2, zza1sei, zza2sei As String
-        Dim kka, kkb, kkc As Boolean
+        Dim kka, kkc As Boolean
         kka = False
-        kkb = False
         kkc = False
         za1 = ""
         za2 = ""
@@ -1581,9 +1577,7 @@ Public Class Form31
                 kka = True
                 kkc = True
             End If
-            kkb = False
             If (d_ * 1000) Mod e_ = 0 Then
-                kkb = True
                 kkc = True
             End If
         Loop Until kkc = True
@@ -2024,7 +2018,6 @@ Public Class Form31
     ''' </summary>
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         g3.FillRectangle(Brushes.White, 0, 0, 230, 600)
-        Dim ka As String = ""
         Select Case monnum
             ' Before any set is generated, the monkotas entries are Nothing. "+" treats Nothing as
             ' an empty string, so only the labels are drawn.

@@ -129,7 +129,6 @@ Public Class Form41
     ''' as it is.
     ''' </summary>
     Public Sub gyou2(xx As Integer, yy As Integer, st As String, su As Integer)
-        Dim x0 As Integer
         Dim jx As Integer
         Dim hh As Integer
         Dim zan As String
@@ -484,7 +483,6 @@ Public Class Form41
                     st = st & " "
                     st = st.Remove(0, 1)
                 End If
-                x0 = jx1
                 jx2 = 0
                 yy = yy + hh
                 jx1 = 0
@@ -501,7 +499,6 @@ Public Class Form41
     ''' handling here: Þ, Ý, ß and á fall to the plain branch and are drawn as ordinary characters.
     ''' </summary>
     Public Sub gyou23(xx As Integer, yy As Integer, st As String, su As Integer)
-        Dim x0 As Integer
         Dim hh As Integer
         Dim zan As String
         Dim z As Integer
@@ -760,7 +757,6 @@ Public Class Form41
                     st = st & " "
                     st = st.Remove(0, 1)
                 End If
-                x0 = jx1
                 jx2 = 0
                 yy = yy + hh
                 jx1 = 0
@@ -1875,10 +1871,8 @@ dave:
     End Sub
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        Dim kot As String
         ' Only the left 230 px are blanked, which covers the 195 px that PictureBox3 shows.
         g3.FillRectangle(Brushes.White, 0, 0, 230, 600)
-        kot = ""
         Select Case monnum
             Case 0
                 gyou23(5, 60, "(1) " & monkotas(1), 15)
